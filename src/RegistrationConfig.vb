@@ -44,7 +44,7 @@ Public Class RegistrationConfig
 
     Private Sub createRegistrationConfig()
         Dim registrationConfig As XmlElement
-        Dim rootNode As XmlElement = getDocument().SelectSingleNode("SrrTrainsConfig")
+        Dim rootNode As XmlElement = getDocument().SelectSingleNode("LanvalioTrainsConfig")
         registrationConfig = getDocument.CreateElement("RegistrationConfig")
         rootNode.AppendChild(registrationConfig)
     End Sub
@@ -52,7 +52,7 @@ Public Class RegistrationConfig
     Private Sub getConfigFromDocu()
         Dim nl As XmlNodeList
 
-        nl = getDocument().SelectNodes("SrrTrainsConfig/RegistrationConfig")
+        nl = getDocument().SelectNodes("LanvalioTrainsConfig/RegistrationConfig")
         If nl.Count >= 1 Then
             getRegistrationInfoFromDocu()
         End If
@@ -70,13 +70,13 @@ Public Class RegistrationConfig
         Dim package As String
         Dim key As String
 
-        nl = getDocument().SelectNodes("SrrTrainsConfig/RegistrationConfig/RegistrationInfo")
+        nl = getDocument().SelectNodes("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo")
         If nl.Count >= 1 Then
             'get the settings
-            id1Node = getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/ID1")
-            id2Node = getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/ID2")
-            packageNode = getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/Package")
-            keyNode = getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/Key")
+            id1Node = getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/ID1")
+            id2Node = getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/ID2")
+            packageNode = getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/Package")
+            keyNode = getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/Key")
 
             id1 = id1Node.ChildNodes.Item(0).Value
             id2 = id2Node.ChildNodes.Item(0).Value
@@ -96,10 +96,10 @@ Public Class RegistrationConfig
         Dim content As XmlCharacterData
 
         If (m_registrationInfo.keyFits()) Then ' registration info in document only valid if key fits
-            nl = getDocument().SelectNodes("SrrTrainsConfig/RegistrationConfig/RegistrationInfo")
+            nl = getDocument().SelectNodes("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo")
             If nl.Count = 0 Then
                 ' include new settings
-                root = getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig")
+                root = getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig")
 
                 newSetting = getDocument().CreateElement("RegistrationInfo")
                 node = getDocument().CreateElement("ID1")
@@ -121,10 +121,10 @@ Public Class RegistrationConfig
                 node.AppendChild(content)
             Else
                 'modify the registration information
-                getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/ID1").ChildNodes.Item(0).Value = m_registrationInfo.getID1()
-                getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/ID2").ChildNodes.Item(0).Value = m_registrationInfo.getID2()
-                getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/Package").ChildNodes.Item(0).Value = m_registrationInfo.getPackage()
-                getDocument().SelectSingleNode("SrrTrainsConfig/RegistrationConfig/RegistrationInfo/Key").ChildNodes.Item(0).Value = m_registrationInfo.getKey()
+                getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/ID1").ChildNodes.Item(0).Value = m_registrationInfo.getID1()
+                getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/ID2").ChildNodes.Item(0).Value = m_registrationInfo.getID2()
+                getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/Package").ChildNodes.Item(0).Value = m_registrationInfo.getPackage()
+                getDocument().SelectSingleNode("LanvalioTrainsConfig/RegistrationConfig/RegistrationInfo/Key").ChildNodes.Item(0).Value = m_registrationInfo.getKey()
             End If
         End If
     End Sub

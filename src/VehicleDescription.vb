@@ -24,10 +24,10 @@ Public Class VehicleDescription
       Throw New Exception("Cannot create a vehicle description with empty vehicle id")
     End If
     ' if there is no Vehicle section create it before adding a vehicle node
-    If docu.SelectNodes("SrrTrainsConfig/LayoutConfig/Vehicles").Count = 0 Then
-      ' LayoutConfig must already exist under SrrTrainsConfig. Only the Vehicles section is
+    If docu.SelectNodes("LanvalioTrainsConfig/LayoutConfig/Vehicles").Count = 0 Then
+      ' LayoutConfig must already exist under LanvalioTrainsConfig. Only the Vehicles section is
       ' created on demand.
-      docu.SelectSingleNode("SrrTrainsConfig/LayoutConfig").AppendChild( _
+      docu.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig").AppendChild( _
                         docu.CreateElement("Vehicles"))
     End If
     ' create a new vehicle node
@@ -43,7 +43,7 @@ Public Class VehicleDescription
     m_vehicleId = vehicleId
 
     ' Connect vehicle node to document
-    docu.SelectSingleNode("SrrTrainsConfig/LayoutConfig/Vehicles").AppendChild( _
+    docu.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/Vehicles").AppendChild( _
       m_vehicle)
     ' add the file path. if it is NOT used by the dialog then
     ' the NULL string will be safed 
