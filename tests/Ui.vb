@@ -20,24 +20,24 @@ Public Module Ui
         Dim failure As Exception = Nothing
         Dim uiThread As New Threading.Thread(
             Sub()
-                s_answers = New Queue(Of Action(Of Form))
-                s_answered = New List(Of Form)
-                Asked = New List(Of String)
-                s_failure = Nothing
-                AddHandler Application.ThreadException, Sub(sender, e) fail(e.Exception)
-                s_timer = New Timer With {.Interval = 50}
-                AddHandler s_timer.Tick, AddressOf answerModal
-                s_timer.Start()
                 Try
+                    s_answers = New Queue(Of Action(Of Form))
+                    s_answered = New List(Of Form)
+                    Asked = New List(Of String)
+                    AddHandler Application.ThreadException, Sub(sender, e) fail(e.Exception)
+                    s_timer = New Timer With {.Interval = 50}
+                    AddHandler s_timer.Tick, AddressOf answerModal
+                    s_timer.Start()
                     body()
+                    s_timer.Stop()
                 Catch ex As Exception
                     fail(ex)
+                Finally
+                    For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                        openForm.Dispose()
+                    Next
                 End Try
                 failure = s_failure
-                s_timer.Stop()
-                For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    openForm.Dispose()
-                Next
             End Sub)
         uiThread.SetApartmentState(Threading.ApartmentState.STA)
         uiThread.Start()
