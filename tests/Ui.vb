@@ -58,13 +58,16 @@ Public Module Ui
 
     ''' <summary>Answers a file dialog as a user who types the path and presses Open or Save.</summary>
     Public Sub AnswerFile(ByVal fileDialog As FileDialog, ByVal path As String)
+        fileDialog.InitialDirectory = IO.Path.GetDirectoryName(path)
         Answer(Sub(dialog)
-                   CType(privateField(fileDialog, "fileNameComboBox"), ComboBox).Text = path
+                   CType(privateField(fileDialog, "fileNameComboBox"), ComboBox).Text = IO.Path.GetFileName(path)
                    CType(privateField(fileDialog, "openSaveButton"), Button).PerformClick()
                End Sub)
     End Sub
 
     Private Sub answerModal(ByVal sender As Object, ByVal e As EventArgs)
+        ' a dialog that was hidden may be shown again, and is answered again then
+        s_answered.RemoveAll(Function(dialog) Not dialog.Visible)
         For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If openForm.Modal AndAlso openForm.Visible AndAlso Not s_answered.Contains(openForm) AndAlso s_answers.Count > 0 Then
                 s_answered.Add(openForm)
