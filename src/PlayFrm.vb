@@ -253,7 +253,7 @@ Public Class PlayFrm
     ''' </summary>
     Private Sub Btn_ConsoleParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ConsoleParameters.Click
         Dim args() As String = Cmb_ConsoleObjects.Text.Split("-"c)
-        If (args.Length = 2 And args(0).Length > 0 And args(1).Length > 0 And checkNameAsterisk(args(0)) And checkNameAsterisk(args(1))) Then
+        If (args.Length = 2 AndAlso args(0).Length > 0 AndAlso args(1).Length > 0 AndAlso checkNameAsterisk(args(0)) AndAlso checkNameAsterisk(args(1))) Then
             m_console.setLevel(Cmb_ConsoleObjects.Text)
             ' The combo holds module first, but the scene command takes the path in reverse order,
             ' e.g. "m1-o2" is sent as "o2-m1".

@@ -125,8 +125,13 @@ Public Module Ui
         If target.CanSelect AndAlso TypeOf target Is Button Then
             CType(target, Button).PerformClick()
         Else
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
+            Raise(target, "OnClick")
         End If
+    End Sub
+
+    ''' <summary>Raises a control's event, such as OnDoubleClick, as its window would.</summary>
+    Public Sub Raise(ByVal target As Control, ByVal onEvent As String)
+        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
     End Sub
 
     Private Function privateField(ByVal owner As Object, ByVal name As String) As Object
