@@ -145,11 +145,12 @@ Public Class MainFrm
         End If
         ' the module lists exist only when the main file has its module group and script
         If (mainFile.isRegisterable()) Then
+            Dim moduleNames As List(Of String) = mainFile.getModuleNames()
             Dim i As Integer
-            For i = 0 To mainFile.getModuleNames().Count - 1
-                m_layoutConfig.addModule(mainFile.getModuleNames()(i), mainFile.getFilePaths()(i))
+            For i = 0 To moduleNames.Count - 1
+                m_layoutConfig.addModule(moduleNames(i), mainFile.getFilePaths()(i))
             Next
-            m_layoutConfig.removeUnknownModules(mainFile.getModuleNames())
+            m_layoutConfig.removeUnknownModules(moduleNames)
         End If
         Return mainFile
     End Function
