@@ -34,10 +34,11 @@ Public Class EventOut
 
     ''' <summary>Stores the value and calls every observer with a typed event out of that value.</summary>
     Friend Sub send(ByVal fieldType As String, ByVal valueText As String)
+        Dim value As EventOut = typed(fieldType, valueText)
         m_value = valueText
         Dim timeStamp As Double = (DateTime.UtcNow - New DateTime(1970, 1, 1)).TotalSeconds
         For Each entry In m_observers.ToArray()
-            entry.Key.callback(typed(fieldType, valueText), timeStamp, entry.Value)
+            entry.Key.callback(value, timeStamp, entry.Value)
         Next
     End Sub
 
