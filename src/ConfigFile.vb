@@ -105,15 +105,16 @@ Public MustInherit Class ConfigFile
 
 			xmlSettings.Schemas.Add(m_xmlNs, m_schemaFile)
 			AddHandler xmlSettings.ValidationEventHandler, AddressOf ValidationEventHandler
-			xmlSettings.ValidationFlags = xmlSettings.ValidationFlags And XmlSchemaValidationFlags.ReportValidationWarnings
+			xmlSettings.ValidationFlags = xmlSettings.ValidationFlags Or XmlSchemaValidationFlags.ReportValidationWarnings
 			xmlSettings.ValidationType = ValidationType.Schema
 			' Members are assigned only after doc.Load succeeds, so a failed load keeps the
 			' previous document, file name and change flag.
 			xmlReader = XmlReader.Create(fileName, xmlSettings)
-			' create doc
-			doc = newDocument()
-            doc.Load(xmlReader)
-            xmlReader.Close()
+			Using xmlReader
+				' create doc
+				doc = newDocument()
+				doc.Load(xmlReader)
+			End Using
             m_document = doc
 
             ' set file name

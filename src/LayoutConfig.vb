@@ -245,9 +245,9 @@ Public Class LayoutConfig
 
         list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/MUinfo"))
         If (list.count >= 1) Then
-            ' When MUinfo exists, both Address and Port are expected to hold a text child.
-            m_address = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Address").FirstChild.Value
-            m_port = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Port").FirstChild.Value
+            ' When MUinfo exists, both Address and Port are expected; an empty one gives "".
+            m_address = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Address").InnerText
+            m_port = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Port").InnerText
         End If
     End Sub
 
@@ -255,8 +255,8 @@ Public Class LayoutConfig
         Dim absPath As String
 
         If Not (m_pathMainFile = "") Then
-            ' Stored relative only when a root path is known and the main path begins with it.
-            Dim relative As Boolean = If(m_rootPath = "", False, m_pathMainFile.StartsWith(m_rootPath))
+            ' Stored relative only when a root path is known and the main path lies below it.
+            Dim relative As Boolean = If(m_rootPath = "", False, m_pathMainFile.StartsWith(m_rootPath & "\") Or m_pathMainFile.StartsWith(m_rootPath & "/"))
             If (relative) Then
                 ' Skips the root plus its separator. Root "C:\Layouts" (10 chars) and
                 ' "C:\Layouts\main.xml" give "main.xml".
@@ -313,8 +313,8 @@ Public Class LayoutConfig
             MUNode.AppendChild(portNode)
             configNode.AppendChild(MUNode)
         Else
-            getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Address").FirstChild.Value = m_address
-            getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Port").FirstChild.Value = m_port
+            getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Address").InnerText = m_address
+            getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Port").InnerText = m_port
         End If
     End Sub
 

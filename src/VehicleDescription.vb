@@ -91,8 +91,8 @@ Public Class VehicleDescription
       m_filPath.AppendChild(docu.CreateElement("Url"))
       m_filPath.Item("Url").AppendChild(docu.CreateTextNode("C:\"))
     End If
-    ' Requires the first child of FilePath to have a child node holding the path text.
-    m_filePath = m_filPath.FirstChild.FirstChild.Value
+    ' The path is the text of the first child of FilePath; an empty one gives "".
+    m_filePath = m_filPath.FirstChild.InnerText
   End Sub
 
   Public Function getVehicleId() As String

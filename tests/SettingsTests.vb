@@ -77,6 +77,15 @@ Public Class SettingsTests
             Assert.Contains("<AbsolutePath>/elsewhere/main.x3d</AbsolutePath>", File.ReadAllText(folder.PathOf("layout.srr")))
             Assert.True(layout.Load(folder.PathOf("layout.srr")))
             Assert.Equal("/elsewhere/main.x3d", layout.getMainFilePath())
+
+            ' a config with no server and a freehand vehicle without a file
+            File.WriteAllText(folder.PathOf("empty.srr"), "<LanvalioTrainsConfig><LayoutConfig><MUinfo><Address /><Port /></MUinfo>" &
+                              "<Vehicles><Vehicle><VehicleId>freehand</VehicleId><FilePath><Url /></FilePath></Vehicle></Vehicles></LayoutConfig></LanvalioTrainsConfig>")
+            Assert.True(loaded.Load(folder.PathOf("empty.srr")))
+            Assert.Equal({"", "", ""}, {loaded.getAddress(), loaded.getPort(), loaded.getVehicleFilePath("freehand")})
+            loaded.setMU("trains.local", "4711")
+            loaded.Save()
+            Assert.Contains("<Address>trains.local</Address>", File.ReadAllText(folder.PathOf("empty.srr")))
         End Using
     End Sub
 
@@ -101,6 +110,8 @@ Public Class SettingsTests
 
             File.WriteAllText(folder.PathOf("refused.srr"), saved.Replace("<ModuleName>", "<Name>").Replace("</ModuleName>", "</Name>"))
             Assert.False(layout.Load(folder.PathOf("refused.srr")))
+            File.WriteAllText(folder.PathOf("other.srr"), "<Other xmlns=""urn:other""/>")
+            Assert.False(layout.Load(folder.PathOf("other.srr")))
             Assert.Equal({"station"}, layout.getModuleNames())
         End Using
     End Sub
