@@ -26,8 +26,9 @@ Public Class MainFile
             xmlReaderSettings.ProhibitDtd = False
             xmlReaderSettings.XmlResolver = Nothing
             xmlReader = XmlReader.Create(fileName, xmlReaderSettings)
-            myDocument.Load(xmlReader)
-            xmlReader.Close()
+            Using xmlReader
+                myDocument.Load(xmlReader)
+            End Using
 
             ' State is replaced only after a successful parse, so a failed load keeps the previous
             ' document and name.
@@ -71,9 +72,9 @@ Public Class MainFile
             xmlWriterSettings.Indent = True
             xmlWriterSettings.IndentChars = "  "
             xmlWriterSettings.NewLineChars = "" & vbCrLf & ""
-            Dim myWriter = XmlWriter.Create(m_fileName, xmlWriterSettings)
-            m_document.Save(myWriter)
-            myWriter.Close()
+            Using myWriter = XmlWriter.Create(m_fileName, xmlWriterSettings)
+                m_document.Save(myWriter)
+            End Using
         Catch e As XmlException
             MsgBox("when saving main file: XmlException: " & e.Message, MsgBoxStyle.Information)
         Catch e As Xml.Schema.XmlSchemaValidationException
@@ -110,6 +111,11 @@ Public Class MainFile
         Return m_fileName = ""
     End Function
     Private Sub analyse()
+        ' Nodes and lists of a previously loaded document are dropped first.
+        m_moduleScript = Nothing
+        m_moduleGroup = Nothing
+        m_moduleNames = Nothing
+        m_filePaths = Nothing
         Dim moduleScripts As XmlNodeList = m_document.SelectNodes("X3D/Scene/Script")
         For i = 0 To moduleScripts.Count - 1
             Dim attributes As XmlAttributeCollection = moduleScripts.Item(i).Attributes
@@ -195,9 +201,9 @@ Public Class MainFile
         Dim url As String = "../" & parentDir & "/" & My.Computer.FileSystem.GetName(filePath)
         Dim doc = New XmlDocument()
         ' The template text goes through String.Format with {0} as the module name and {1} as the
-        ' url, so any literal brace in DynModule.srr must be doubled. The template must contain
-        ' X3D/Scene/Group.
-        doc.LoadXml(String.Format(My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\DynModule.srr"), moduleName, url))
+        ' url, both escaped for XML, so any literal brace in DynModule.srr must be doubled. The
+        ' template must contain X3D/Scene/Group.
+        doc.LoadXml(String.Format(My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\DynModule.srr"), System.Security.SecurityElement.Escape(moduleName), System.Security.SecurityElement.Escape(url)))
         ' The group belongs to the template document, so it needs a deep import before it can be
         ' appended here.
         group = m_document.ImportNode(doc.SelectSingleNode("X3D/Scene/Group"), True)

@@ -127,6 +127,12 @@ Public Class MainWindowTests
                        saved.Load(mainFile)
                        Assert.Equal(1, saved.SelectNodes("//Group[@DEF='station']").Count)
                    End Sub)
+            ' a main file without its module group, loaded after one with it, takes no module
+            Dim reloaded As New MainFile
+            reloaded.Load(mainFile)
+            reloaded.Load(WriteScene(folder.PathOf("plain.x3d"), "Other"))
+            Assert.False(reloaded.isRegisterable())
+            Assert.Null(reloaded.getModuleNames())
         End Using
     End Sub
 
