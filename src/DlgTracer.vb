@@ -30,11 +30,11 @@ Public Class DlgTracer
             fn = FreeFile()
             FileOpen(fn, fileName, OpenMode.Append)
         Else
+            ' Runs before the new file is opened, so that the same file can be opened again, and
+            ' before m_traceFileNo is overwritten, because it closes the number still stored there.
+            closeTraceFile()
             fn = FreeFile()
             FileOpen(fn, fileName, OpenMode.Output)
-            ' Must run before m_traceFileNo is overwritten, because it closes the number still
-            ' stored there.
-            closeTraceFile()
         End If
         m_traceFileNo = fn
         m_traceFile = fileName

@@ -162,7 +162,7 @@ Public Class PlayFrm
         ' login dialog while this modal one is open.
         ConnectionTimer.Stop()
         If (DlgLogin.ShowDialog = Windows.Forms.DialogResult.OK) Then
-            m_sceneInterface.setCredentials("[""" & DlgLogin.UsernameTextBox.Text & """ """ & DlgLogin.UsernameTextBox.Text & """]")
+            m_sceneInterface.setCredentials("[""" & DlgLogin.UsernameTextBox.Text & """ """ & DlgLogin.PasswordTextBox.Text & """]")
         Else
             ' If the login is cancelled, the scene is put into its idle state instead of being
             ' given credentials.
@@ -291,7 +291,7 @@ Public Class PlayFrm
     ''' fail. A lone "*" passes because checkName accepts the empty string.
     ''' </summary>
     Public Function checkNameAsterisk(ByVal myName As String) As Boolean
-        If (myName.Length > 0 And CType(myName(myName.Length - 1), String) = "*") Then
+        If (myName.Length > 0 AndAlso CType(myName(myName.Length - 1), String) = "*") Then
             myName = myName.Substring(0, myName.Length - 1)
         End If
         Return checkName(myName)

@@ -681,8 +681,8 @@ Public Class SceneInterface
             Dim tmp As String = ""
             For ChCnt As Integer = 1 To m_myForm.TBChatIn.Lines(LnCnt).Length
                 Dim ch As Char = Mid(m_myForm.TBChatIn.Lines(LnCnt), ChCnt, 1)
-                ' XML and scene format require that quotations marks are escaped
-                If (ch = """" Or ch = "'") Then
+                ' XML and scene format require that quotations marks and backslashes are escaped
+                If (ch = """" Or ch = "'" Or ch = "\") Then
                     ' For example, the line say "hi" becomes "say \"hi\"".
                     tmp += "\" & ch
                 Else

@@ -77,13 +77,14 @@ Public Class SceneTests
                       Ui.Answer(Sub(dialog)
                                     Dim login As DlgLogin = dialog
                                     login.UsernameTextBox.Text = "anna"
+                                    login.PasswordTextBox.Text = "secret"
                                     login.OK.PerformClick()
                                 End Sub)
                       Send(scene, "Conn", "isActive", "SFBool", "TRUE")
                       Assert.Equal("Connected...", scene.LblStatus.Text)
                       Ui.WaitFor(Function() scene.LblStatus.Text = "trying login...", "login")
                       Assert.Equal("Login to MU Scene", Ui.Asked.Single())
-                      Assert.Equal("SceneInterface.credentials=[""anna"" ""anna""]", lastSent(scene))
+                      Assert.Equal("SceneInterface.credentials=[""anna"" ""secret""]", lastSent(scene))
                   End Sub, multiUser:=True)
     End Sub
 
@@ -264,6 +265,16 @@ Public Class SceneTests
                        Send(scene, "SrrControl", "traceOutput", "MFString", """third line""")
                        Ui.Click(scene.Btn_CloseTracerFile)
                        Assert.Equal({"Tracer Output follows......", "first line", "second line", "third line", ""}, File.ReadAllText(folder.PathOf("trace.log")).Split({vbCrLf, vbLf}, StringSplitOptions.None))
+                       ' a file opened again while it is open starts afresh, once the user lets it be replaced
+                       For Each opening In {1, 2}
+                           Ui.Pump()
+                           Ui.AnswerFile(scene.DialogStartWriteTraceOutput, folder.PathOf("trace.log"))
+                           Ui.Answer(DialogResult.Yes)
+                           Ui.Click(scene.Btn_OpenTraceFile)
+                       Next
+                       Send(scene, "SrrControl", "traceOutput", "MFString", """fourth line""")
+                       Ui.Click(scene.Btn_CloseTracerFile)
+                       Assert.Equal({"fourth line", ""}, File.ReadAllText(folder.PathOf("trace.log")).Split({vbCrLf, vbLf}, StringSplitOptions.None))
 
                        Ui.Click(scene.Btn_ClearTracer)
                        Assert.Equal("Tracer output follows...", scene.m_tracerOutput.Txt_TracerOutput.Text)
