@@ -51,7 +51,6 @@ Public NotInheritable Partial Class SplashScreen
       bRes = MsgBox("This is the first time you use the Testframe after installation." + Chr(13) + Chr(10) + "Ensure that you have installed the BS Contact X3D Player, v7.212" + Chr(13) + Chr(10) + "and the BS Collaborate Server (in case of multi user layouts)." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Should Testframe continue now?", _
                     CType( _
                     MsgBoxStyle.Question + _
-                    MsgBoxStyle.Critical + _
                     MsgBoxStyle.OkCancel, _
                     Microsoft.VisualBasic.MsgBoxStyle),  _
                     "Important Question") = MsgBoxResult.Ok
