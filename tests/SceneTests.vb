@@ -267,7 +267,6 @@ Public Class SceneTests
                        Assert.Equal({"Tracer Output follows......", "first line", "second line", "third line", ""}, File.ReadAllText(folder.PathOf("trace.log")).Split({vbCrLf, vbLf}, StringSplitOptions.None))
                        ' a file opened again while it is open starts afresh, once the user lets it be replaced
                        For Each opening In {1, 2}
-                           Ui.Pump()
                            Ui.AnswerFile(scene.DialogStartWriteTraceOutput, folder.PathOf("trace.log"))
                            Ui.Answer(DialogResult.Yes)
                            Ui.Click(scene.Btn_OpenTraceFile)

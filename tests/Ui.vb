@@ -66,11 +66,16 @@ Public Module Ui
     End Sub
 
     Private Sub answerModal(ByVal sender As Object, ByVal e As EventArgs)
-        ' a dialog that was hidden may be shown again, and is answered again then
-        s_answered.RemoveAll(Function(dialog) Not dialog.Visible)
         For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If openForm.Modal AndAlso openForm.Visible AndAlso Not s_answered.Contains(openForm) AndAlso s_answers.Count > 0 Then
                 s_answered.Add(openForm)
+                ' a dialog that is hidden may be shown again, and is answered again then
+                Dim unmark As EventHandler = Nothing
+                unmark = Sub(form, shown)
+                             s_answered.Remove(openForm)
+                             RemoveHandler openForm.VisibleChanged, unmark
+                         End Sub
+                AddHandler openForm.VisibleChanged, unmark
                 Dim message As Object = privateField(openForm, "msgbox_text")
                 Asked.Add(If(message, openForm.Text))
                 ' run from the dialog's own loop, so that the answer may open another dialog
