@@ -8,8 +8,8 @@ Public Class DlgModuleCheck
     ''' Must be called before the dialog is shown, since OK reads the configuration without a
     ''' Nothing check.
     ''' </summary>
-    Public Sub setLayoutConfig(ByVal lay As LayoutConfig)
-        m_layoutConfig = lay
+    Public Sub setLayoutConfig(ByVal layoutConfig As LayoutConfig)
+        m_layoutConfig = layoutConfig
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click

@@ -8,8 +8,8 @@ Public Class DlgVehicleCheck
     ''' <summary>
     ''' Must be called before the dialog is shown, because OK reads m_layoutConfig.
     ''' </summary>
-    Sub setLayoutConfig(ByVal lay As LayoutConfig)
-        m_layoutConfig = lay
+    Sub setLayoutConfig(ByVal layoutConfig As LayoutConfig)
+        m_layoutConfig = layoutConfig
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click

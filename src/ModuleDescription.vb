@@ -41,9 +41,9 @@ Public Class ModuleDescription
   ''' Will be used during re-opening
   ''' </summary>
   ''' <param name="docu">The document root</param>
-  ''' <param name="modul">The node of the module</param>
-  Public Sub New(ByVal docu As XmlDocument, ByVal modul As XmlNode)
-    m_module = modul
+  ''' <param name="moduleNode">The node of the module</param>
+  Public Sub New(ByVal docu As XmlDocument, ByVal moduleNode As XmlNode)
+    m_module = moduleNode
     readModule()
   End Sub
 

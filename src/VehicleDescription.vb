@@ -8,8 +8,8 @@ Imports System.Xml
 Public Class VehicleDescription
   Private m_vehicleId As String = ""
   Private m_filePath As String = ""
-  Private m_vehId As XmlElement
-  Private m_filPath As XmlElement
+  Private m_vehicleIdNode As XmlElement
+  Private m_filePathNode As XmlElement
   Private m_vehicle As XmlElement
   ''' <summary>
   ''' Will be used during new including predefinced values
@@ -34,8 +34,8 @@ Public Class VehicleDescription
     m_vehicle = docu.CreateElement("Vehicle")
     m_vehicle.AppendChild(docu.CreateElement("VehicleId"))
     ' Item returns the first child named VehicleId, which here is the element just appended.
-    m_vehId = m_vehicle.Item("VehicleId")
-    m_vehId.AppendChild(docu.CreateTextNode(vehicleId))
+    m_vehicleIdNode = m_vehicle.Item("VehicleId")
+    m_vehicleIdNode.AppendChild(docu.CreateTextNode(vehicleId))
 
     ' The new node has no FilePath yet, so this creates one with Url "C:\" and sets m_filePath to
     ' "C:\". The setFilePath call below then writes filePath only if it differs from "C:\".
@@ -55,44 +55,44 @@ Public Class VehicleDescription
   ''' will be read in
   ''' </summary>
   ''' <param name="docu">The document root</param>
-  ''' <param name="vehi">The node of the vehicle whose
+  ''' <param name="vehicleNode">The node of the vehicle whose
   ''' subnodes shall be provided by this class</param>
-  Public Sub New(ByVal docu As XmlDocument, ByVal vehi As XmlNode)
-    m_vehicle = vehi
-    m_vehId = vehi.SelectSingleNode("VehicleId")
+  Public Sub New(ByVal docu As XmlDocument, ByVal vehicleNode As XmlNode)
+    m_vehicle = vehicleNode
+    m_vehicleIdNode = vehicleNode.SelectSingleNode("VehicleId")
     ' The existing node must hold a VehicleId element with a text child.
-    m_vehicleId = m_vehId.FirstChild.Value
+    m_vehicleId = m_vehicleIdNode.FirstChild.Value
     readVehicle(docu)
   End Sub
 
   ''' <summary>
-  ''' Will read in all known sub nodes and missinre mandatory sub nodes
+  ''' Will read in all known sub nodes and missing mandatory sub nodes
   ''' </summary>
   ''' <param name="docu">The document root</param>
   Private Sub readVehicle(ByVal docu As XmlDocument)
     ' read all vehicle properties
     Dim elemList As XmlNodeList  ' child nodes of the vehicle
-    Dim bVal As Boolean = False  ' missing file path node?
+    Dim filePathFound As Boolean = False  ' file path node found?
     Dim count As Integer
     ' get the child list
     elemList = m_vehicle.ChildNodes
     ' check for existing FilePath node
     For count = 0 To elemList.Count - 1
-      ' If several FilePath children exist, the last one found is kept in m_filPath.
+      ' If several FilePath children exist, the last one found is kept in m_filePathNode.
       If (elemList.Item(count).Name = "FilePath") Then
-        bVal = True   ' file path does yet exist
-        m_filPath = elemList.Item(count)
+        filePathFound = True   ' file path does yet exist
+        m_filePathNode = elemList.Item(count)
       End If
     Next
     ' if file path is undefined, create the path node
-    If Not bVal Then
-      m_filPath = docu.CreateElement("FilePath")
-      m_vehicle.AppendChild(m_filPath)
-      m_filPath.AppendChild(docu.CreateElement("Url"))
-      m_filPath.Item("Url").AppendChild(docu.CreateTextNode("C:\"))
+    If Not filePathFound Then
+      m_filePathNode = docu.CreateElement("FilePath")
+      m_vehicle.AppendChild(m_filePathNode)
+      m_filePathNode.AppendChild(docu.CreateElement("Url"))
+      m_filePathNode.Item("Url").AppendChild(docu.CreateTextNode("C:\"))
     End If
     ' The path is the text of the first child of FilePath; an empty one gives "".
-    m_filePath = m_filPath.FirstChild.InnerText
+    m_filePath = m_filePathNode.FirstChild.InnerText
   End Sub
 
   Public Function getVehicleId() As String
@@ -119,11 +119,11 @@ Public Class VehicleDescription
       ' remove yet inserted children of file path
       m_vehicle.Item("FilePath").RemoveAll()
       ' create the text node for URL-node
-      Dim raw As XmlNode = docu.CreateTextNode(filePath)
+      Dim textNode As XmlNode = docu.CreateTextNode(filePath)
       ' create the URL node
       Dim elem As XmlNode = docu.CreateElement("Url")
       ' insert the text node into the URL nod
-      elem.AppendChild(raw)
+      elem.AppendChild(textNode)
       ' add the URL node including its text node to the file path node
       m_vehicle.Item("FilePath").AppendChild(elem)
     End If
