@@ -44,18 +44,15 @@ Public NotInheritable Partial Class SplashScreen
   End Sub
 
   Private Sub showMainWindow()
-    Dim bRes As Boolean = True
+    Dim continueStart As Boolean = True
     ' If the first-start warning is cancelled, the dependency flag stays unset, so the warning
     ' appears again next start.
     If Not (m_overallConfig.getDependenciesChecked()) Then
-      bRes = MsgBox("This is the first time you use the Testframe after installation." + Chr(13) + Chr(10) + "Ensure that you have installed the BS Contact X3D Player, v7.212" + Chr(13) + Chr(10) + "and the BS Collaborate Server (in case of multi user layouts)." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "Should Testframe continue now?", _
-                    CType( _
-                    MsgBoxStyle.Question + _
-                    MsgBoxStyle.OkCancel, _
-                    Microsoft.VisualBasic.MsgBoxStyle),  _
+      continueStart = MsgBox("This is the first time you use the Testframe after installation." + vbCrLf + "Ensure that you have installed the BS Contact X3D Player, v7.212" + vbCrLf + "and the BS Collaborate Server (in case of multi user layouts)." + vbCrLf + vbCrLf + "Should Testframe continue now?", _
+                    MsgBoxStyle.Question Or MsgBoxStyle.OkCancel, _
                     "Important Question") = MsgBoxResult.Ok
     End If
-    If bRes Then
+    If continueStart Then
       m_overallConfig.setDependenciesChecked()
       MainFrm.SetOverallConfig(m_overallConfig)
       MainFrm.SetRegistrationConfig(m_registrationConfig)
