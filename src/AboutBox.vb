@@ -4,7 +4,7 @@
 ''' </summary>
 Public NotInheritable Class AboutBox
 
-    Private Sub AboutBox1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AboutBox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Title festlegen.
         Dim appTitle As String
         ' An empty Title falls back to the assembly name without its extension.
@@ -40,11 +40,4 @@ Public NotInheritable Class AboutBox
         Me.Close()
     End Sub
 
-    Private Sub TableLayoutPanel_Paint(sender As Object, e As PaintEventArgs) Handles TableLayoutPanel.Paint
-
-    End Sub
-
-    Private Sub LabelProductName_Click(sender As Object, e As EventArgs) Handles LabelProductName.Click
-
-    End Sub
 End Class

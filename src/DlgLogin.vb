@@ -1,8 +1,8 @@
 Public Class DlgLogin
 
     ''' <summary>
-    ''' Accepts any user name, including an empty one; the password box stays disabled and is never
-    ''' read.
+    ''' Accepts any user name, including an empty one; the password box stays disabled, so the
+    ''' password sent is empty.
     ''' </summary>
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
         ' Für den Login muss keine Überprüfung stattfinden,

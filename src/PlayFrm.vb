@@ -178,7 +178,7 @@ Public Class PlayFrm
 #End Region
 
 #Region "Tracer Actions"
-    Private Sub Btn_SetTraceLevels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_TraceLevels.Click
+    Private Sub Btn_TraceLevels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_TraceLevels.Click
         ' init DlgTraceLevels with current trace levels
         DlgTraceLevels.Txt_TLSrrOper.Text = Str(m_TLSrrOper)
         DlgTraceLevels.Txt_TLSrrInit.Text = Str(m_TLSrrInit)
