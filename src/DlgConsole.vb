@@ -60,18 +60,18 @@ Public Class DlgConsole
             OK_Button.Enabled = True
             Cancel_Button.Enabled = False
 
-            Dim key As String
+            Dim responseText As String
             Txt_ConsoleResponse.Text = ""
 
-            key = ""
+            responseText = ""
 
             Dim i As Integer
 
             For i = 0 To consoleResponse.getSize - 1
-                key = key & consoleResponse.get1Value(i) & vbCrLf
+                responseText = responseText & consoleResponse.get1Value(i) & vbCrLf
             Next
 
-            Txt_ConsoleResponse.Text = key
+            Txt_ConsoleResponse.Text = responseText
 
 
         Else
@@ -97,7 +97,7 @@ Public Class DlgConsole
 
             ' The number of dash-separated parts picks the combo: "*" is 1 (modules), "*-a" is 2
             ' (objects), and three or more go to parameters.
-            consoleLevel = requestString.Split(CType("-", Char)).Length
+            consoleLevel = requestString.Split("-"c).Length
 
             'Cmb_ConsoleModules
             'Cmb_ConsoleObjects
@@ -117,7 +117,7 @@ Public Class DlgConsole
             If countMods > 0 Then
                 For q = 0 To consoleMods.Length - 1
                     ' Only names at the requested depth are listed, after the request itself.
-                    If consoleMods(q).Split(CType("-", Char)).Length = consoleLevel Then
+                    If consoleMods(q).Split("-"c).Length = consoleLevel Then
                         tmpCombo.Items.Add(Me.m_parent.flipConsole(consoleMods(q)))
                     End If
                 Next

@@ -22,7 +22,7 @@ Public Class SceneInterface
     Const Translation As Integer = 10
     Const Rotation As Integer = 11
     Const Scale As Integer = 12
-    Const Transint As Integer = 13
+    Const TransformInit As Integer = 13
     Const SaveTrans As Integer = 14
     Const SetupPoints As Integer = 15
     Const Vehicles As Integer = 16
@@ -126,7 +126,7 @@ Public Class SceneInterface
             getEOTranslation.unAdvise(Me)
             getEORotation.unAdvise(Me)
             getEOScale.unAdvise(Me)
-            getEOTransint.unAdvise(Me)
+            getEOTransformInit.unAdvise(Me)
             getEOSave.unAdvise(Me)
             m_modulesAdvised = False
         End If
@@ -424,7 +424,7 @@ Public Class SceneInterface
             getEOTranslation.advise(Me, Translation)
             getEORotation.advise(Me, Rotation)
             getEOScale.advise(Me, Scale)
-            getEOTransint.advise(Me, Transint)
+            getEOTransformInit.advise(Me, TransformInit)
             getEOSave.advise(Me, SaveTrans)
             m_modulesAdvised = True
 
@@ -754,21 +754,21 @@ Public Class SceneInterface
                 initModulesInterface(True)
 
                 ' set registered vehicles by ids according to entries in test frame config
-                ' store result in vehicIds
+                ' store result in vehicleEntries
                 Dim vehicleIds As List(Of String) = MainFrm.readVehicleIds()
-                Dim vehicIds As String = ""
-                For vehicCount As Integer = 0 To vehicleIds.Count - 1
-                    If (vehicIds <> "") Then
-                        vehicIds += " "
+                Dim vehicleEntries As String = ""
+                For vehicleNo As Integer = 0 To vehicleIds.Count - 1
+                    If (vehicleEntries <> "") Then
+                        vehicleEntries += " "
                     End If
                     ' Each entry is "id;path", separated by spaces. Ids V1 and V2 with paths p1
                     ' and p2 give ["V1;p1" "V2;p2"], and no configured ids give [].
-                    vehicIds += """" & vehicleIds(vehicCount) & ";" & _
-                    MainFrm.readVehicleFilePath(vehicleIds(vehicCount)) & """"
+                    vehicleEntries += """" & vehicleIds(vehicleNo) & ";" & _
+                    MainFrm.readVehicleFilePath(vehicleIds(vehicleNo)) & """"
                 Next
-                vehicIds = "[" + vehicIds + "]"
+                vehicleEntries = "[" + vehicleEntries + "]"
                 Try
-                    m_myForm.TheScene.setNodeEventIn("TrainManager", "registerVehicles", vehicIds)
+                    m_myForm.TheScene.setNodeEventIn("TrainManager", "registerVehicles", vehicleEntries)
                 Catch ex As Exception
                     m_myForm.LblStatus.Text = "could not send vehicle registration command!"
                 End Try
@@ -837,9 +837,8 @@ Public Class SceneInterface
             m_myForm.Txt_rA.Text = res(3)
         ElseIf userData.Equals(Scale) Then
             Dim EOValue As ContactComLib.EventOutSFFloat = value
-            Dim res As String = EOValue.toString()
-            m_myForm.Txt_scale.Text = res
-        ElseIf userData.Equals(Transint) Then
+            m_myForm.Txt_scale.Text = EOValue.toString()
+        ElseIf userData.Equals(TransformInit) Then
             Dim EOValue As ContactComLib.EventOutSFInt32 = value
             Dim intValue As Integer = EOValue.getValue()
             ' Only an index inside the combo is looked up, and the stored transformation is read
@@ -1051,7 +1050,7 @@ Public Class SceneInterface
         Return node.getEventOut("save")
     End Function
 
-    Private Function getEOTransint() As EventOut
+    Private Function getEOTransformInit() As EventOut
         Dim node As Node = m_myForm.TheScene.getNode("ModuleScript")
         Return node.getEventOut("transformInitRequest")
     End Function
