@@ -101,10 +101,10 @@ Public Class LayoutConfig
     Private Sub getConfigFromDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig"))
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig")
         ' Modules, vehicles and the other settings are read only when a LayoutConfig element
         ' exists; otherwise the lists are not rebuilt.
-        If (list.count >= 1) Then
+        If (list.Count >= 1) Then
             getMainFilePathFromDocu()
             getAutoLoadFromDocu()
             getModulesFromDocu()
@@ -116,9 +116,9 @@ Public Class LayoutConfig
     Private Sub getMainFilePathFromDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/MainFile"))
-        If (list.count >= 1) Then
-            list = getDocument.selectNodes("LanvalioTrainsConfig/LayoutConfig/MainFile/RelativePath")
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/MainFile")
+        If (list.Count >= 1) Then
+            list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/MainFile/RelativePath")
             ' Exactly one RelativePath element wins; otherwise AbsolutePath is read. With
             ' m_rootPath "C:\Layouts" and RelativePath "main.xml" the result is
             ' "C:\Layouts\main.xml".
@@ -130,7 +130,7 @@ Public Class LayoutConfig
                     m_pathMainFile = m_rootPath & "\" & entry.ChildNodes.Item(0).Value
                 End If
             Else
-                Dim entry As XmlNode = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MainFile/AbsolutePath")
+                Dim entry As XmlNode = getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MainFile/AbsolutePath")
                 If (entry.ChildNodes.Count = 1) Then
                     m_pathMainFile = entry.ChildNodes.Item(0).Value
                 End If
@@ -141,8 +141,8 @@ Public Class LayoutConfig
     Private Sub getAutoLoadFromDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/AutoLoad"))
-        If (list.count >= 1) Then
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/AutoLoad")
+        If (list.Count >= 1) Then
             Dim entry As XmlNode = list.Item(0)
             If (entry.ChildNodes.Count = 1) Then
                 ' Only the exact lowercase text "true" gives True; "True" or "1" read as False.
@@ -154,7 +154,7 @@ Public Class LayoutConfig
     Private Sub getModulesFromDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/Modules/Module"))
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/Modules/Module")
         m_modules = New List(Of ModuleDescription)
         Dim i As Integer
         For i = 0 To list.Count - 1
@@ -172,7 +172,7 @@ Public Class LayoutConfig
     Private Sub getVehiclesFromDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/Vehicles/Vehicle"))
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/Vehicles/Vehicle")
         m_vehicles = New List(Of VehicleDescription)
         Dim i As Integer
         For i = 0 To list.Count - 1
@@ -243,16 +243,16 @@ Public Class LayoutConfig
     Private Sub getMUFromDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/MUinfo"))
-        If (list.count >= 1) Then
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/MUinfo")
+        If (list.Count >= 1) Then
             ' When MUinfo exists, both Address and Port are expected; an empty one gives "".
-            m_address = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Address").InnerText
-            m_port = getDocument.selectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Port").InnerText
+            m_address = getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Address").InnerText
+            m_port = getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig/MUinfo/Port").InnerText
         End If
     End Sub
 
     Private Sub setMainFilePathInDocu()
-        Dim absPath As String
+        Dim pathString As String
 
         If Not (m_pathMainFile = "") Then
             ' Stored relative only when a root path is known and the main path lies below it.
@@ -260,12 +260,12 @@ Public Class LayoutConfig
             If (relative) Then
                 ' Skips the root plus its separator. Root "C:\Layouts" (10 chars) and
                 ' "C:\Layouts\main.xml" give "main.xml".
-                absPath = m_pathMainFile.Substring(m_rootPath.Length + 1)
+                pathString = m_pathMainFile.Substring(m_rootPath.Length + 1)
             Else
-                absPath = m_pathMainFile
+                pathString = m_pathMainFile
             End If
 
-            SavePathInDocu("LanvalioTrainsConfig/LayoutConfig", "MainFile", relative, absPath)
+            SavePathInDocu("LanvalioTrainsConfig/LayoutConfig", "MainFile", relative, pathString)
         End If
     End Sub
 
@@ -283,11 +283,11 @@ Public Class LayoutConfig
         ' The AutoLoad element is created on the first write; after that the text of its first
         ' child is overwritten.
         If list.Count = 0 Then
-            Dim controlnode As XmlElement = CType(getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig"), XmlElement)
-            Dim modeNode As XmlElement = getDocument.CreateElement("AutoLoad")
-            Dim modeTextNode As XmlCharacterData = getDocument.CreateTextNode(autoLoadStr)
-            modeNode.AppendChild(modeTextNode)
-            controlnode.AppendChild(modeNode)
+            Dim configNode As XmlElement = getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig")
+            Dim autoLoadNode As XmlElement = getDocument.CreateElement("AutoLoad")
+            Dim autoLoadTextNode As XmlCharacterData = getDocument.CreateTextNode(autoLoadStr)
+            autoLoadNode.AppendChild(autoLoadTextNode)
+            configNode.AppendChild(autoLoadNode)
         Else
             list.Item(0).ChildNodes.Item(0).Value = autoLoadStr
         End If
@@ -297,10 +297,10 @@ Public Class LayoutConfig
     Private Sub setMUInDocu()
         Dim list As XmlNodeList
 
-        list = getDocument.selectNodes(("LanvalioTrainsConfig/LayoutConfig/MUinfo"))
+        list = getDocument.SelectNodes("LanvalioTrainsConfig/LayoutConfig/MUinfo")
         ' MUinfo with Address and Port is created on the first write; later writes replace the
         ' existing texts.
-        If (list.count = 0) Then
+        If (list.Count = 0) Then
             Dim configNode As XmlElement = getDocument.SelectSingleNode("LanvalioTrainsConfig/LayoutConfig")
             Dim MUNode As XmlElement = getDocument.CreateElement("MUinfo")
             Dim addressNode As XmlElement = getDocument.CreateElement("Address")

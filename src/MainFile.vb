@@ -71,7 +71,7 @@ Public Class MainFile
             xmlWriterSettings.Encoding = System.Text.Encoding.ASCII
             xmlWriterSettings.Indent = True
             xmlWriterSettings.IndentChars = "  "
-            xmlWriterSettings.NewLineChars = "" & vbCrLf & ""
+            xmlWriterSettings.NewLineChars = vbCrLf
             Using myWriter = XmlWriter.Create(m_fileName, xmlWriterSettings)
                 m_document.Save(myWriter)
             End Using
@@ -85,8 +85,8 @@ Public Class MainFile
     End Sub
     Private Sub createMainFileInDocu()
         Dim x3dNode As XmlElement
-        Dim hNode As XmlElement
-        Dim sNode As XmlElement
+        Dim headNode As XmlElement
+        Dim sceneNode As XmlElement
 
         Dim xmlAttribute As XmlAttribute
 
@@ -97,10 +97,10 @@ Public Class MainFile
         xmlAttribute = m_document.CreateAttribute("profile")
         xmlAttribute.Value = "Immersive"
         x3dNode.Attributes.Append(xmlAttribute)
-        hNode = m_document.CreateElement("head")
-        sNode = m_document.CreateElement("Scene")
-        x3dNode.AppendChild(hNode)
-        x3dNode.AppendChild(sNode)
+        headNode = m_document.CreateElement("head")
+        sceneNode = m_document.CreateElement("Scene")
+        x3dNode.AppendChild(headNode)
+        x3dNode.AppendChild(sceneNode)
 
         m_document.AppendChild(x3dNode)
     End Sub
@@ -156,8 +156,8 @@ Public Class MainFile
                 m_moduleNames.Add(moduleName)
 
                 Dim filePath As String = ""
-                Dim epd As XmlElement = m_moduleGroups.Item(i).SelectSingleNode("ExternProtoDeclare")
-                attributes = epd.Attributes
+                Dim externProtoDeclare As XmlElement = m_moduleGroups.Item(i).SelectSingleNode("ExternProtoDeclare")
+                attributes = externProtoDeclare.Attributes
                 For j = 0 To attributes.Count - 1
                     If attributes.Item(j).Name = "url" Then
                         filePath = attributes.Item(j).Value
