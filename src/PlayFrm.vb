@@ -291,7 +291,7 @@ Public Class PlayFrm
     ''' fail. A lone "*" passes because checkName accepts the empty string.
     ''' </summary>
     Public Function checkNameAsterisk(ByVal myName As String) As Boolean
-        If (myName.Length > 0 AndAlso CType(myName(myName.Length - 1), String) = "*") Then
+        If (myName.Length > 0 AndAlso myName(myName.Length - 1) = "*") Then
             myName = myName.Substring(0, myName.Length - 1)
         End If
         Return checkName(myName)
@@ -303,7 +303,7 @@ Public Class PlayFrm
     Public Function checkName(ByVal myName As String) As Boolean
         Dim i As Integer
         For i = 0 To myName.Length - 1
-            If ((CType(myName(i), String) <> "_") And (CType(myName(i), String) <> ".") And ((CType(myName(i), String) < "0") Or (CType(myName(i), String) > "9")) And ((CType(myName(i), String) < "a") Or (CType(myName(i), String) > "z")) And ((CType(myName(i), String) < "A") Or (CType(myName(i), String) > "Z"))) Then
+            If ((myName(i) <> "_") And (myName(i) <> ".") And ((myName(i) < "0") Or (myName(i) > "9")) And ((myName(i) < "a") Or (myName(i) > "z")) And ((myName(i) < "A") Or (myName(i) > "Z"))) Then
                 Return False
             End If
         Next i
